@@ -29,7 +29,7 @@ Public Class GARRALINNetworkClass
             sNICS(nNICcounter, 0) = adapter.Id
             sNICS(nNICcounter, 1) = adapter.Name
             sNICS(nNICcounter, 2) = adapter.Description
-            sNICS(nNICcounter, 3) = adapter.OperationalStatus
+            sNICS(nNICcounter, 3) = adapter.OperationalStatus.ToString
             sNICS(nNICcounter, 4) = adapter.GetPhysicalAddress.ToString
             Dim j As Int16 = 4
             sNICS(nNICcounter, 5) = ""
@@ -192,7 +192,7 @@ Public Class GARRALINNetworkClass
         If reply.Status = IPStatus.Success Then
             Return (reply.RoundtripTime.ToString)
         Else
-            Return ("Failed: " & reply.Status)
+            Return ("Failed: " & reply.Status.ToString)
         End If
     End Function
     Public Function GetLocalMACAddress() As String

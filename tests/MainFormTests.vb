@@ -69,11 +69,18 @@ Public Class MainFormTests
         Using oForm As TechSupport = ShowMainForm()
             Dim txtText As TextBox = oForm.Controls("txtText")
             txtText.Text = "Call the help desk at 555-0100"
-            oForm.Controls("txtKey").Text = "workshop"
+            oForm.Controls("txtKey").Text = "workshop-one"
             CType(oForm.Controls("btnEncrypt"), Button).PerformClick()
-            Assert.NotEqual("Call the help desk at 555-0100", txtText.Text)
+            Dim sFirstCipher As String = txtText.Text
+            Assert.NotEqual("Call the help desk at 555-0100", sFirstCipher)
             CType(oForm.Controls("btnDecrypt"), Button).PerformClick()
             Assert.Equal("Call the help desk at 555-0100", txtText.Text)
+            ' The same text never gives the same cipher text, and every character of the key counts.
+            CType(oForm.Controls("btnEncrypt"), Button).PerformClick()
+            Assert.NotEqual(sFirstCipher, txtText.Text)
+            oForm.Controls("txtKey").Text = "workshop-two"
+            CType(oForm.Controls("btnDecrypt"), Button).PerformClick()
+            Assert.Equal("ERR", txtText.Text)
         End Using
     End Sub
 

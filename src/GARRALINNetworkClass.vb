@@ -37,7 +37,6 @@ Public Class GARRALINNetworkClass
             sNICS(nNICcounter, 7) = ""
             For Each gateway As GatewayIPAddressInformation In adapter.GetIPProperties.GatewayAddresses
                 j = j + 1
-                Dim g As String = gateway.Address.ToString
                 sNICS(nNICcounter, j) = gateway.Address.ToString
             Next
             j = 7

@@ -196,14 +196,14 @@ Public Class GARRALINNetworkClass
     End Function
     Public Function GetLocalMACAddress() As String
         ' WBEM requires a reference to Microsoft WMI Scripting V1.1 Library
-        Dim OS As WbemScripting.SWbemObject
-        Dim OSes As WbemScripting.SWbemObjectSet
+        Dim adapter As WbemScripting.SWbemObject
+        Dim adapters As WbemScripting.SWbemObjectSet
         Dim macadr As String = ""
-        OSes = GetObject("winmgmts:").ExecQuery( _
+        adapters = GetObject("winmgmts:").ExecQuery( _
           "SELECT MACAddress FROM Win32_NetworkAdapter " & _
           "WHERE ((MACAddress Is Not NULL) AND (Manufacturer <> 'Microsoft'))")
-        For Each OS In OSes
-            macadr = OS.MACAddress
+        For Each adapter In adapters
+            macadr = adapter.MACAddress
             Exit For
         Next
         Return (macadr)

@@ -19,8 +19,7 @@ Public Class IHSsecurityClass
                 End If
             Loop Until n = 0
             Try
-                Dim inputByteArray() As Byte = New [Byte](stringToDecrypt.Length) {}
-                inputByteArray = Convert.FromBase64String(stringToDecrypt)
+                Dim inputByteArray() As Byte = Convert.FromBase64String(stringToDecrypt)
                 Array.Copy(inputByteArray, salt, 16)
                 Array.Copy(inputByteArray, 16, IV, 0, 16)
                 Dim kdf As New Rfc2898DeriveBytes(sEncryptionKey, salt, 100000, HashAlgorithmName.SHA256)
@@ -32,8 +31,7 @@ Public Class IHSsecurityClass
                 Dim cs As New CryptoStream(ms, aesProvider.CreateDecryptor(key, IV), CryptoStreamMode.Write)
                 cs.Write(inputByteArray, 32, inputByteArray.Length - 64)
                 cs.FlushFinalBlock()
-                Dim enc As System.Text.Encoding = System.Text.Encoding.UTF8
-                dStr = enc.GetString(ms.ToArray)
+                dStr = Encoding.UTF8.GetString(ms.ToArray)
             Catch e As Exception
                 dStr = "ERR"
             End Try

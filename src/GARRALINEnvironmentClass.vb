@@ -128,7 +128,7 @@ Public Class GARRALINEnvironmentClass
         lDriveAvailFreeSpace = diDriveInfo.AvailableFreeSpace
         lDriveTotalSpace = diDriveInfo.TotalSize
         sDriveFormat = diDriveInfo.DriveFormat
-        sDriveName = CStr(diDriveInfo.Name)
+        sDriveName = diDriveInfo.Name
         sDriveVolLabel = diDriveInfo.VolumeLabel
         ' This stores the DriveType enum number as text, so GetDriveTypeFriendly matches it
         ' against 0 to 6.
